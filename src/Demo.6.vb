@@ -180,7 +180,7 @@ Partial Public Class Demo
             'Just work with board 0 for simplicity
             m_iBoard = 0
             BoardList.Text = CStr(m_lstBoards(m_iBoard))
-            BoardList.SelectedItem = 0
+            BoardList.SelectedIndex = 0
 
             m_OvlX = 100
             m_OvlY = 100
@@ -200,7 +200,7 @@ Partial Public Class Demo
             m_cmbMergeFields.Add("Custom")
             MergeFields.Items.AddRange(m_cmbMergeFields.ToArray())
             MergeFields.Text = CStr(m_cmbMergeFields(2))
-            MergeFields.SelectedItem = 2
+            MergeFields.SelectedIndex = 2
             ' The index passed to SN_SetMergeMethod is the combo position, so 2 here matches the
             ' "Merge" entry selected above.
             SN_SetMergeMethod(2, New MergeCallBack(AddressOf CMerge.CustMergeCallBack), m_iBoard)
@@ -241,9 +241,9 @@ Partial Public Class Demo
             m_cmbSource.Add("HDSDI720P2")
             Source.Items.AddRange(m_cmbSource.ToArray())
             Source.Text = CStr(m_cmbSource(m_input))
-            Source.SelectedItem = m_input
+            Source.SelectedIndex = m_input
 
-            Channel.SelectedItem = 0
+            Channel.SelectedIndex = 0
             Channel.Text = CStr(Channel.Items(0))
 
             ' 2 goes with the NTSC radio and 1 with PAL, the same values the radio handlers send.
@@ -294,7 +294,7 @@ Partial Public Class Demo
             SelDVIOut.Items.AddRange(m_cmbDVIOut.ToArray())
             ' Index 4 is the "1920x1080" entry. SN_SetDvi receives the list index, not the text.
             dvi_idx = 4
-            SelDVIOut.SelectedItem = dvi_idx
+            SelDVIOut.SelectedIndex = dvi_idx
             SelDVIOut.Text = CStr(m_cmbDVIOut(CInt(dvi_idx)))
             dvi_test = 0
             m_DviClipL = 0
@@ -391,7 +391,7 @@ Partial Public Class Demo
             MessageBox.Show(errorstr, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             ' Return to original combobox source selection
-            Source.SelectedItem = Me.m_input
+            Source.SelectedIndex = Me.m_input
             Source.Text = CStr(m_cmbSource(m_input))
             rc = m_input
         End If

@@ -24,9 +24,9 @@ Partial Public Class Demo
         fileopen.FilterIndex = 1
         fileopen.RestoreDirectory = True
         If fileopen.ShowDialog() = DialogResult.OK Then
-            If OvlMPEGRegnChk.Checked = True Then regnflag = regnflag Or SN_MPEG
-            If OvlSnapRegnChk.Checked = True Then regnflag = regnflag Or SN_SNAPSHOT
-            If OvlMonitorRegnChk.Checked = True Then regnflag = regnflag Or SN_MONITOR
+            If OvlMPEGRegnChk.Checked = True Then regnflag = regnflag Or MID2246_REGION_MPEG
+            If OvlSnapRegnChk.Checked = True Then regnflag = regnflag Or MID2246_REGION_STILL
+            If OvlMonitorRegnChk.Checked = True Then regnflag = regnflag Or MID2246_REGION_MONITOR
 
             tbname = fileopen.FileName
             ' The length is counted in UTF-8 bytes, not characters, because any non-ASCII
@@ -121,28 +121,28 @@ Partial Public Class Demo
         ovltext.SetTxtcolor(RGB(0, 255, 0))
         ovltext.SetBackcolor(RGB(0, 0, 0))
         ' Or combines the region flags, so this one overlay appears in all three regions.
-        regionnum = SN_MONITOR Or SN_MPEG Or SN_SNAPSHOT
+        regionnum = MID2246_REGION_MONITOR Or MID2246_REGION_MPEG Or MID2246_REGION_STILL
         ovlByte = ovltext.GetOvlBytes()
         i = SN_OverlayText(MPEGSNAPOVERLAY_X, MPEGSNAPOVERLAY_Y, ovlByte(0), regionnum, m_iBoard)
 
         ovltext.SetText("MONITOR")          ' Monitor - White on BlueBlack
         ovltext.SetTxtcolor(RGB(255, 255, 255))
         ovltext.SetBackcolor(RGB(0, 0, 1))
-        regionnum = SN_MONITOR
+        regionnum = MID2246_REGION_MONITOR
         ovlByte = ovltext.GetOvlBytes()
         i = SN_OverlayText(MONITOROVERLAY_X, MONITOROVERLAY_Y, ovlByte(0), regionnum, m_iBoard)
 
         ovltext.SetText("STILL")          'Snapshot region red on black
         ovltext.SetTxtcolor(RGB(255, 0, 0))
         ovltext.SetBackcolor(RGB(0, 0, 0))
-        regionnum = SN_SNAPSHOT
+        regionnum = MID2246_REGION_STILL
         ovlByte = ovltext.GetOvlBytes()
         i = SN_OverlayText(MONITOROVERLAY_X, MONITOROVERLAY_YS, ovlByte(0), regionnum, m_iBoard)
 
         ovltext.SetText("MPEG")          ' MPEG region blue on blueblack
         ovltext.SetTxtcolor(RGB(0, 0, 255))
         ovltext.SetBackcolor(RGB(0, 0, 1))
-        regionnum = SN_MPEG
+        regionnum = MID2246_REGION_MPEG
         ovlByte = ovltext.GetOvlBytes()
         i = SN_OverlayText(MPEGSNAPOVERLAY_X, MPEGSNAPOVERLAY_YS, ovlByte(0), regionnum, m_iBoard)
 
@@ -227,7 +227,7 @@ Partial Public Class Demo
         Dim deltay4 As Integer
         Dim deltax5 As Integer
         Dim deltay5 As Integer
-        Dim regionsnap As Integer = SN_MONITOR Or SN_SNAPSHOT Or SN_MPEG
+        Dim regionsnap As Integer = MID2246_REGION_MONITOR Or MID2246_REGION_STILL Or MID2246_REGION_MPEG
         Dim ovlText As overlay_text_t = New overlay_text_t
 
         file1 = "CrossHairSml.bmp"
@@ -468,12 +468,12 @@ Partial Public Class Demo
         InputList.Update()
         ' regsrcnum receives the signal status of each input and regsrcval its video standard. If
         ' the call fails, the placeholder text stays in the list.
-        If SN_EnumerateInputs(regsrcnum(0), regsrcval(0), m_iBoard) = SN_SUCCESS Then
+        If SN_EnumerateInputs(regsrcnum(0), regsrcval(0), m_iBoard) = MID2246_SUCCESS Then
             InputList.Items.Clear()
             For i = 0 To 9
-                If regsrcval(i) = SN_NTSC Then
+                If regsrcval(i) = MID2246_VIDSYS_NTSC Then
                     srctype = "NTSC"
-                ElseIf regsrcval(i) = SN_PAL Then
+                ElseIf regsrcval(i) = MID2246_VIDSYS_PAL Then
                     srctype = "PAL"
                 Else
                     srctype = "UNKNOWN"
@@ -530,7 +530,7 @@ Partial Public Class Demo
         Dim level As Integer
 
         level = SliderBright.Value
-        SN_SetLevels(SN_BRIGHTNESS, level, m_iBoard)
+        SN_SetLevels(MID2246_LEVEL_BRIGHTNESS, level, m_iBoard)
         BrightNumLbl.Text = level.ToString("d")
     End Sub
 
@@ -538,7 +538,7 @@ Partial Public Class Demo
         Dim level As Integer
 
         level = SliderContrast.Value
-        SN_SetLevels(SN_CONTRAST, level, m_iBoard)
+        SN_SetLevels(MID2246_LEVEL_CONTRAST, level, m_iBoard)
         ContrastNumLbl.Text = level.ToString("d")
     End Sub
 
@@ -546,14 +546,14 @@ Partial Public Class Demo
         Dim level As Integer
 
         level = SliderSat.Value
-        SN_SetLevels(SN_SATURATION, level, m_iBoard)
+        SN_SetLevels(MID2246_LEVEL_SATURATION, level, m_iBoard)
         SatNumLbl.Text = level.ToString("d")
     End Sub
     Private Sub SliderHue_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles SliderHue.Scroll
         Dim level As Integer
 
         level = SliderHue.Value
-        SN_SetLevels(SN_HUE, level, m_iBoard)
+        SN_SetLevels(MID2246_LEVEL_HUE, level, m_iBoard)
         HueNumLbl.Text = level.ToString("d")
     End Sub
 #End Region
@@ -566,19 +566,19 @@ Partial Public Class Demo
     Private Sub RadioLineIn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioLineIn.Leave
         Dim option_val As Integer = 0   ' Line input
 
-        SN_SetAudioInput(SN_LINEIN, option_val, m_iBoard)
+        SN_SetAudioInput(MID2246_AUDIO_LINE, option_val, m_iBoard)
     End Sub
 
     Private Sub RadioMicIn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMicIn.Leave
         Dim option_val As Integer = 0   ' No mic boost
 
-        SN_SetAudioInput(SN_MICIN, option_val, m_iBoard)
+        SN_SetAudioInput(MID2246_AUDIO_MIC, option_val, m_iBoard)
     End Sub
 
     Private Sub RadioMicWithBoost_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMicWithBoost.Leave
         Dim option_val As Integer = 1   ' Mic Boost
 
-        SN_SetAudioInput(SN_MICIN, option_val, m_iBoard)
+        SN_SetAudioInput(MID2246_AUDIO_MIC, option_val, m_iBoard)
     End Sub
 
 #End Region
@@ -693,8 +693,8 @@ Partial Public Class Demo
 
     Private Sub DetectSdiBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetectSdiBtn.Click
         Dim chanIdx As Integer
-        ' SelectedIndex is -1 when no channel is chosen, and SN_SDI_OFFSET is still added to it.
-        chanIdx = Channel.SelectedIndex + SN_SDI_OFFSET
+        ' SelectedIndex is -1 when no channel is chosen, and MID2246_SOURCE_SDI is still added to it.
+        chanIdx = Channel.SelectedIndex + MID2246_SOURCE_SDI
         If SN_IsValidSdi(chanIdx, m_iBoard) <> 0 Then
             MessageBox.Show("Valid SD or HD-SDI signal detected.", "Valid Video", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
@@ -843,10 +843,10 @@ Partial Public Class Demo
         m_vidWin2.Show()
         m_vidWin.Show()
 
-        'This sets message SN_WM_PLAYBACK_STATUS to be passed to your form whenever the file player stops
+        'This sets message WM_PLAYEVENT to be passed to your form whenever the file player stops
         'SN_PLAY_ENDED or repeats a file SN_PLAY_RESTART
 
-        SN_SetNotifyDuringFilePlay(Me.Handle, SN_WM_PLAYBACK_STATUS, m_iBoard)
+        SN_SetNotifyDuringFilePlay(Me.Handle, WM_PLAYEVENT, m_iBoard)
         SN_PlaybackVideoW(m_sFilenameVid, m_iBoard)
         SN_PlaybackSetRate(m_iPlaybackRate, m_iBoard)
         PlayFileSliderUpdateTimer.Interval = 250    ' We want to check it every 250 mS

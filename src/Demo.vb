@@ -158,6 +158,31 @@ Partial Public Class Demo
   Private Const START2B_POSITION As Integer = 420
   Private Const START2L_POSITION As Integer = 590
   Private Const START2R_POSITION As Integer = 690
+  ''' <summary>
+  ''' Overlay kinds that SN_GetOverlayIdx reports for a slot. 0 is an empty slot.
+  ''' </summary>
+  Private Const SN_TEXT As Integer = 1
+  Private Const SN_IMAGE As Integer = 2
+  ''' <summary>
+  ''' The locked status of SN_GetVidStatus and SN_EnumerateInputs. 0 means no lock.
+  ''' </summary>
+  Private Const SN_SIGNAL_GOOD As Integer = 1
+  ''' <summary>
+  ''' The seek range used with the playback position calls, the same as PlayFileSlider's Maximum.
+  ''' </summary>
+  Private Const SN_POSNPERCENT As Integer = 100
+  Private Const SN_PAUSE_ON As Integer = 1
+  Private Const SN_PAUSE_OFF As Integer = 0
+  ''' <summary>
+  ''' Where the test labels go, in the 0 to 799 by 0 to 479 overlay space. The MPEG and snapshot
+  ''' labels stand on the right, the monitor ones on the left, and the YS rows below the Y rows.
+  ''' </summary>
+  Private Const MPEGSNAPOVERLAY_X As Integer = 450
+  Private Const MPEGSNAPOVERLAY_Y As Integer = 100
+  Private Const MPEGSNAPOVERLAY_YS As Integer = 300
+  Private Const MONITOROVERLAY_X As Integer = 50
+  Private Const MONITOROVERLAY_Y As Integer = 100
+  Private Const MONITOROVERLAY_YS As Integer = 300
 
   Private m_vidsys As Integer
   Private m_input As Integer
@@ -394,8 +419,8 @@ Partial Public Class Demo
   ''' The non-W and W forms are declared identically. Under Declare Auto, String arguments are
   ''' marshalled as Unicode on NT-family Windows for both.
   ''' </summary>
-  Declare Auto Function SN_StartRecord Lib "mid2246_vb.dll" (ByRef filename As String, ByVal size As Integer, ByVal breakonrecsize As Integer, ByVal board As Integer) As Integer
-  Declare Auto Function SN_StartRecordW Lib "mid2246_vb.dll" (ByRef filename As String, ByVal size As Integer, ByVal breakonrecsize As Integer, ByVal board As Integer) As Integer
+  Declare Auto Function SN_StartRecord Lib "mid2246_vb.dll" (ByVal filename As String, ByVal size As Integer, ByVal breakonrecsize As Integer, ByVal board As Integer) As Integer
+  Declare Auto Function SN_StartRecordW Lib "mid2246_vb.dll" (ByVal filename As String, ByVal size As Integer, ByVal breakonrecsize As Integer, ByVal board As Integer) As Integer
   Declare Auto Function SN_SetNotifyAtRecordEnd Lib "mid2246_vb.dll" (ByVal hNotifyApp As IntPtr, ByVal mNotifyMessage As Integer, ByVal board As Integer) As Integer
   Declare Auto Function SN_PauseRecord Lib "mid2246_vb.dll" (ByVal board As Integer) As Integer
   Declare Auto Function SN_ResumeRecord Lib "mid2246_vb.dll" (ByVal board As Integer) As Integer
@@ -406,15 +431,15 @@ Partial Public Class Demo
   ''' delegate in a field so the garbage collector does not collect it.
   ''' </summary>
   Declare Auto Function SN_SetMergeMethod Lib "mid2246_vb.dll" (ByVal merge_method As Integer, ByVal custom_alg As MergeCallBack, ByVal board As Integer) As Integer
-  Declare Auto Function SN_SnapshotToFile Lib "mid2246_vb.dll" (ByRef filename As String, ByVal filetype As Integer, ByVal freezetime As Integer, ByVal wait As Integer, ByVal qual As Integer, _
+  Declare Auto Function SN_SnapshotToFile Lib "mid2246_vb.dll" (ByVal filename As String, ByVal filetype As Integer, ByVal freezetime As Integer, ByVal wait As Integer, ByVal qual As Integer, _
                                                                 ByVal CustMergeSize As Integer, ByVal board As Integer) As Integer
-  Declare Auto Function SN_SnapshotToFileW Lib "mid2246_vb.dll" (ByRef filename As String, ByVal filetype As Integer, ByVal freezetime As Integer, ByVal wait As Integer, ByVal qual As Integer, _
+  Declare Auto Function SN_SnapshotToFileW Lib "mid2246_vb.dll" (ByVal filename As String, ByVal filetype As Integer, ByVal freezetime As Integer, ByVal wait As Integer, ByVal qual As Integer, _
                                                                 ByVal CustMergeSize As Integer, ByVal board As Integer) As Integer
 
   Declare Auto Function SN_FreezeFrame Lib "mid2246_vb.dll" (ByVal bFreeze As Integer, ByVal board As Integer) As Integer
   Declare Auto Function SN_GetVidStatus Lib "mid2246_vb.dll" (ByVal board As Integer) As Integer
 
-  Declare Auto Function SN_PlaybackVideoW Lib "mid2246_vb.dll" (ByRef filename_plus_path As String, ByVal board As Integer) As Integer
+  Declare Auto Function SN_PlaybackVideoW Lib "mid2246_vb.dll" (ByVal filename_plus_path As String, ByVal board As Integer) As Integer
   Declare Auto Function SN_StopPlayback Lib "mid2246_vb.dll" (ByVal board As Integer) As Integer
   Declare Auto Function SN_PausePlayback Lib "mid2246_vb.dll" (ByVal bPause As Integer, ByVal board As Integer) As Integer
   ''' <summary>
@@ -431,7 +456,7 @@ Partial Public Class Demo
   ''' </summary>
   Declare Auto Function SN_PlaybackGetSeekPosition Lib "mid2246_vb.dll" (ByVal range As Integer, ByVal board As Integer) As Integer
 
-  Declare Auto Function SN_DisplaySnapshotW Lib "mid2246_vb.dll" (ByRef filename As String, ByVal time As Integer, ByVal board As Integer) As Integer
+  Declare Auto Function SN_DisplaySnapshotW Lib "mid2246_vb.dll" (ByVal filename As String, ByVal time As Integer, ByVal board As Integer) As Integer
   Declare Auto Function SN_StopDisplaySnapshot Lib "mid2246_vb.dll" (ByVal board As Integer) As Integer
 
   Declare Auto Function SN_SetMute Lib "mid2246_vb.dll" (ByVal bMute As Integer, ByVal board As Integer) As Integer
