@@ -70,7 +70,7 @@ Partial Public Class Demo
         filename_str = System.Runtime.InteropServices.Marshal.PtrToStringAnsi(m.LParam)
 
         'Convert ASCII String to Unicode string
-        ReDim ByteArray(filename_str.Length)
+        ReDim ByteArray(filename_str.Length - 1)
         ' Each character code is narrowed to one byte, and the byte sequence is then decoded as
         ' UTF-8 into the name shown to the user.
         For i = 0 To filename_str.Length - 1

@@ -19,6 +19,9 @@ Public Class Harness
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Directory.CreateDirectory(Folder)
         Environment.CurrentDirectory = Folder
+        ' A form that disposed itself (unplugged board) shuts the driver down again when finalized.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         AddHandler Closer.Tick, AddressOf Answer
         Closer.Start()
         Form = New Demo()
