@@ -10,6 +10,8 @@ Public Class Harness
     ' What a file dialog is answered with (Nothing cancels it), and a colour dialog.
     Public FileAnswer As String
     Public ColorAnswer As Drawing.Color = Drawing.Color.Red
+    ' Deletes the answered file as its dialog closes, before the form hands it on.
+    Public DeleteAnswerOnClose As Boolean
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "app-demo-tests")
     Private ReadOnly Closer As New Timer With {.Interval = 50}
 
@@ -98,7 +100,8 @@ Public Class Harness
             ElseIf AnswerDialog(f) Then
                 Continue For
             End If
-            f.Close()
+            ' A box may belong to another thread's modal loop: it is closed on its own thread.
+            f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
         Next
     End Sub
 
@@ -114,10 +117,16 @@ Public Class Harness
             Return True
         End If
         If FileAnswer Is Nothing Then Return False
+        ' Mono's file dialog deadlocks when closed while it still makes the folder's thumbnails.
+        FileDialogTicks += 1
+        If FileDialogTicks Mod 10 <> 0 Then Return True
+        If DeleteAnswerOnClose Then AddHandler CType(f, Form).FormClosed, Sub() File.Delete(FileAnswer)
         all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileAnswer
         all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
         Return True
     End Function
+
+    Private FileDialogTicks As Integer
 
     Private Shared Function Descendants(c As Control) As List(Of Control)
         Dim all As New List(Of Control)

@@ -62,7 +62,7 @@ typedef struct {
     intptr_t video_hwnd, msg_hwnd, clip_hwnd;
     int remove_msg;
     double unplug_at;
-    int input, bars, vidsys, aspect, mute, render, recmode, freeze, merge;
+    int input, bars, vidsys, aspect, mute, render, recmode, freeze, frozen_input, frozen_bars, merge;
     merge_cb custom;
     mpeg_config cfg;
     int mpeg_crop[4], position[8], dvi_res, dvi_bars, dvi_crop[4], levels[4], audio, boost, gpout;
@@ -91,7 +91,7 @@ typedef struct {
 static board_t boards[MAX_BOARDS];
 static pthread_mutex_t lock = PTHREAD_MUTEX_INITIALIZER;
 static pthread_t worker;
-static int worker_started;
+static int worker_running;
 
 /* What a posted message's LParam points to lies in this low page: an X format-32 value is 32 bits. */
 typedef struct { void **vtbl; } event_object;
@@ -216,17 +216,21 @@ static void *work(void *arg)
     Display *dpy = NULL;
     Atom atom = 0;
     double last = now();
+    int running = 1;
     (void)arg;
-    for (;;) {
+    while (running) {
         post_t out[64];
         int i, n;
         double t;
         usleep(20000);
         pthread_mutex_lock(&lock);
         t = now();
+        running = 0;
         for (i = 0; i < MAX_BOARDS; i++)
-            if (boards[i].init)
+            if (boards[i].init) {
                 tick(&boards[i], t - last);
+                running = 1;
+            }
         last = t;
         n = queued;
         memcpy(out, queue, n * sizeof *out);
@@ -250,6 +254,8 @@ static void *work(void *arg)
         if (n && dpy)
             XFlush(dpy);
     }
+    if (dpy)
+        XCloseDisplay(dpy);
     return NULL;
 }
 
@@ -307,8 +313,6 @@ int32_t SN_Initialize(intptr_t hwnd, intptr_t msg_hwnd, int32_t remove_msg, int3
         }
         low->events.vtbl = ev_vtbl;
     }
-    if (!worker_started)
-        worker_started = pthread_create(&worker, NULL, work, NULL) == 0;
     b = &boards[id];
     if (b->rec_file)
         fclose(b->rec_file);
@@ -323,23 +327,31 @@ int32_t SN_Initialize(intptr_t hwnd, intptr_t msg_hwnd, int32_t remove_msg, int3
     b->merge = 2;
     b->cfg = (mpeg_config){2, 2000000, 0, 0, 0};
     b->play_rate = 1.0;
+    if (!worker_running)
+        worker_running = pthread_create(&worker, NULL, work, NULL) == 0;
     pthread_mutex_unlock(&lock);
     return SUCCESS;
 }
 
+/* The board's thread ends once no board is left running, so none runs while the library unloads. */
 int32_t SN_Shutdown(int32_t id)
 {
-    int i;
+    int i, running = 0, stop;
     pthread_mutex_lock(&lock);
-    for (i = 0; i < MAX_BOARDS; i++)
+    for (i = 0; i < MAX_BOARDS; i++) {
         if (id == -1 || id == i) {
             if (boards[i].rec_file)
                 fclose(boards[i].rec_file);
             boards[i].rec_file = NULL;
             boards[i].init = 0;
         }
-    queued = 0;
+        running |= boards[i].init;
+    }
+    stop = worker_running && !running;
+    worker_running &= !stop;
     pthread_mutex_unlock(&lock);
+    if (stop)
+        pthread_join(worker, NULL);
     return SUCCESS;
 }
 
@@ -579,9 +591,11 @@ out:
     DONE
 }
 
-/* One RGB frame of the current input as two fields: colour bars, a test pattern, or black. */
+/* One RGB frame of the current input, or of the frozen one, as two fields: colour bars, a test
+   pattern, or black. */
 static void grab(const board_t *b, int w, int h, uint8_t *f0, uint8_t *f1)
 {
+    int input = b->freeze ? b->frozen_input : b->input, show_bars = b->freeze ? b->frozen_bars : b->bars;
     static const uint8_t bars[8][3] = {{255, 255, 255}, {255, 255, 0}, {0, 255, 255}, {0, 255, 0},
                                        {255, 0, 255}, {255, 0, 0}, {0, 0, 255}, {0, 0, 0}};
     int x, y;
@@ -589,9 +603,9 @@ static void grab(const board_t *b, int w, int h, uint8_t *f0, uint8_t *f1)
         uint8_t *row = (y & 1 ? f1 : f0) + (y / 2) * w * 3;
         for (x = 0; x < w; x++) {
             uint8_t *p = row + x * 3;
-            if (b->bars)
+            if (show_bars)
                 memcpy(p, bars[x * 8 / w], 3);
-            else if (live(b->input))
+            else if (live(input))
                 p[0] = p[1] = p[2] = (uint8_t)((x + y) * 255 / (w + h));
             else
                 p[0] = p[1] = p[2] = 0;
@@ -709,6 +723,10 @@ int32_t SN_SnapshotToFile(const char *name, int32_t filetype, int32_t freezetime
 int32_t SN_FreezeFrame(int32_t freeze, int32_t id)
 {
     BOARD(id)
+    if (freeze && !b->freeze) {
+        b->frozen_input = b->input;
+        b->frozen_bars = b->bars;
+    }
     b->freeze = freeze != 0;
     DONE
 }
