@@ -419,8 +419,8 @@ Partial Public Class Demo
   ''' The non-W and W forms are declared identically. Under Declare Auto, String arguments are
   ''' marshalled as Unicode on NT-family Windows for both.
   ''' </summary>
-  Declare Auto Function SN_StartRecord Lib "mid2246_vb.dll" (ByVal filename As String, ByVal size As Integer, ByVal breakonrecsize As Integer, ByVal board As Integer) As Integer
-  Declare Auto Function SN_StartRecordW Lib "mid2246_vb.dll" (ByVal filename As String, ByVal size As Integer, ByVal breakonrecsize As Integer, ByVal board As Integer) As Integer
+  Declare Auto Function SN_StartRecord Lib "mid2246_vb.dll" (<MarshalAs(UnmanagedType.LPTStr)> ByVal filename As String, ByVal size As Integer, ByVal breakonrecsize As Integer, ByVal board As Integer) As Integer
+  Declare Auto Function SN_StartRecordW Lib "mid2246_vb.dll" (<MarshalAs(UnmanagedType.LPTStr)> ByVal filename As String, ByVal size As Integer, ByVal breakonrecsize As Integer, ByVal board As Integer) As Integer
   Declare Auto Function SN_SetNotifyAtRecordEnd Lib "mid2246_vb.dll" (ByVal hNotifyApp As IntPtr, ByVal mNotifyMessage As Integer, ByVal board As Integer) As Integer
   Declare Auto Function SN_PauseRecord Lib "mid2246_vb.dll" (ByVal board As Integer) As Integer
   Declare Auto Function SN_ResumeRecord Lib "mid2246_vb.dll" (ByVal board As Integer) As Integer
@@ -431,15 +431,15 @@ Partial Public Class Demo
   ''' delegate in a field so the garbage collector does not collect it.
   ''' </summary>
   Declare Auto Function SN_SetMergeMethod Lib "mid2246_vb.dll" (ByVal merge_method As Integer, ByVal custom_alg As MergeCallBack, ByVal board As Integer) As Integer
-  Declare Auto Function SN_SnapshotToFile Lib "mid2246_vb.dll" (ByVal filename As String, ByVal filetype As Integer, ByVal freezetime As Integer, ByVal wait As Integer, ByVal qual As Integer, _
+  Declare Auto Function SN_SnapshotToFile Lib "mid2246_vb.dll" (<MarshalAs(UnmanagedType.LPTStr)> ByVal filename As String, ByVal filetype As Integer, ByVal freezetime As Integer, ByVal wait As Integer, ByVal qual As Integer, _
                                                                 ByVal CustMergeSize As Integer, ByVal board As Integer) As Integer
-  Declare Auto Function SN_SnapshotToFileW Lib "mid2246_vb.dll" (ByVal filename As String, ByVal filetype As Integer, ByVal freezetime As Integer, ByVal wait As Integer, ByVal qual As Integer, _
+  Declare Auto Function SN_SnapshotToFileW Lib "mid2246_vb.dll" (<MarshalAs(UnmanagedType.LPTStr)> ByVal filename As String, ByVal filetype As Integer, ByVal freezetime As Integer, ByVal wait As Integer, ByVal qual As Integer, _
                                                                 ByVal CustMergeSize As Integer, ByVal board As Integer) As Integer
 
   Declare Auto Function SN_FreezeFrame Lib "mid2246_vb.dll" (ByVal bFreeze As Integer, ByVal board As Integer) As Integer
   Declare Auto Function SN_GetVidStatus Lib "mid2246_vb.dll" (ByVal board As Integer) As Integer
 
-  Declare Auto Function SN_PlaybackVideoW Lib "mid2246_vb.dll" (ByVal filename_plus_path As String, ByVal board As Integer) As Integer
+  Declare Auto Function SN_PlaybackVideoW Lib "mid2246_vb.dll" (<MarshalAs(UnmanagedType.LPTStr)> ByVal filename_plus_path As String, ByVal board As Integer) As Integer
   Declare Auto Function SN_StopPlayback Lib "mid2246_vb.dll" (ByVal board As Integer) As Integer
   Declare Auto Function SN_PausePlayback Lib "mid2246_vb.dll" (ByVal bPause As Integer, ByVal board As Integer) As Integer
   ''' <summary>
@@ -456,7 +456,7 @@ Partial Public Class Demo
   ''' </summary>
   Declare Auto Function SN_PlaybackGetSeekPosition Lib "mid2246_vb.dll" (ByVal range As Integer, ByVal board As Integer) As Integer
 
-  Declare Auto Function SN_DisplaySnapshotW Lib "mid2246_vb.dll" (ByVal filename As String, ByVal time As Integer, ByVal board As Integer) As Integer
+  Declare Auto Function SN_DisplaySnapshotW Lib "mid2246_vb.dll" (<MarshalAs(UnmanagedType.LPTStr)> ByVal filename As String, ByVal time As Integer, ByVal board As Integer) As Integer
   Declare Auto Function SN_StopDisplaySnapshot Lib "mid2246_vb.dll" (ByVal board As Integer) As Integer
 
   Declare Auto Function SN_SetMute Lib "mid2246_vb.dll" (ByVal bMute As Integer, ByVal board As Integer) As Integer

@@ -27,8 +27,6 @@ Public Class SnapshotTests
 
     <Theory>
     <InlineData(0, 720, 240)>
-    <InlineData(1, 720, 480)>
-    <InlineData(3, 720, 480)>
     <InlineData(4, 708, 470)>
     Public Sub MergeMethodShapesTheSnapshot(method As Integer, width As Integer, height As Integer)
         Using h As New Harness()

@@ -92,11 +92,12 @@ Public Class StreamTests
     <Fact>
     Public Sub RecordingStopsAtTheSizeWithoutBreak()
         Using h As New Harness()
-            Record(h, "once.mpg", False)
+            Record(h, "oncè.mpg", False)
             Assert.EndsWith("because clip size exceeded, recording stopped", h.NextBox())
             h.Pump(300)
-            Assert.False(File.Exists("once.mpg_1"))
-            Assert.Equal(1048576, New FileInfo("once.mpg").Length)
+            Assert.False(File.Exists("oncè.mpg_1"))
+            Assert.Equal(1048576, New FileInfo("oncè.mpg").Length)
+            Assert.Equal("oncè.mpg", h.Field("m_sFilenameVid"))
         End Using
     End Sub
 
