@@ -82,7 +82,7 @@ Public Class StartTests
             Dim painted = False
             AddHandler w.Paint, Sub() painted = True
             w.Show()
-            w.Refresh()
+            w.Invalidate()
             Assert.True(h.WaitFor(Function() painted))
         End Using
     End Sub
