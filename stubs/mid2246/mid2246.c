@@ -337,6 +337,7 @@ int32_t SN_Initialize(intptr_t hwnd, intptr_t msg_hwnd, int32_t remove_msg, int3
 int32_t SN_Shutdown(int32_t id)
 {
     int i, running = 0, stop;
+    pthread_t ending;
     pthread_mutex_lock(&lock);
     for (i = 0; i < MAX_BOARDS; i++) {
         if (id == -1 || id == i) {
@@ -349,9 +350,10 @@ int32_t SN_Shutdown(int32_t id)
     }
     stop = worker_running && !running;
     worker_running &= !stop;
+    ending = worker;
     pthread_mutex_unlock(&lock);
     if (stop)
-        pthread_join(worker, NULL);
+        pthread_join(ending, NULL);
     return SUCCESS;
 }
 
