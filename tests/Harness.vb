@@ -150,4 +150,10 @@ Public Module Images
         Dim head = IO.File.ReadAllBytes(file)
         Return New Drawing.Size(BitConverter.ToInt32(head, 18), BitConverter.ToInt32(head, 22))
     End Function
+
+    Public Function PixelAt(file As String, x As Integer, y As Integer) As Drawing.Color
+        Using image As New Drawing.Bitmap(file)
+            Return image.GetPixel(x, y)
+        End Using
+    End Function
 End Module

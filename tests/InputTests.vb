@@ -40,9 +40,7 @@ Public Class InputTests
             h.Form.CheckColorbar.Checked = True
             Assert.Equal(1, Demo.SN_GetVidStatus(0))
             h.Form.SnapshotRadio.Checked = True
-            Dim bars = New Drawing.Bitmap(h.Snapshot("bars"))
-            Assert.Equal(Drawing.Color.FromArgb(255, 255, 255, 0), bars.GetPixel(150, 100))
-            bars.Dispose()
+            Assert.Equal(Drawing.Color.FromArgb(255, 255, 255, 0), PixelAt(h.Snapshot("bars"), 150, 100))
             h.Form.CheckColorbar.Checked = False
             Assert.Equal(0, Demo.SN_GetVidStatus(0))
         End Using

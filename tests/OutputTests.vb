@@ -6,13 +6,9 @@ Public Class OutputTests
             h.Form.SnapshotRadio.Checked = True
             h.Form.CheckFreeze.Checked = True
             h.Form.Source.SelectedIndex = 1
-            Dim frozen = New Drawing.Bitmap(h.Snapshot("frozen"))
-            Assert.NotEqual(0, frozen.GetPixel(700, 400).R)
-            frozen.Dispose()
+            Assert.NotEqual(0, PixelAt(h.Snapshot("frozen"), 700, 400).R)
             h.Form.CheckFreeze.Checked = False
-            Dim live = New Drawing.Bitmap(h.Snapshot("live"))
-            Assert.Equal(0, live.GetPixel(700, 400).R)
-            live.Dispose()
+            Assert.Equal(0, PixelAt(h.Snapshot("live"), 700, 400).R)
         End Using
     End Sub
 
