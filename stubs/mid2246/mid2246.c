@@ -176,7 +176,7 @@ static void end_record(board_t *b, int reason)
     }
 }
 
-static void tick(board_t *b, double dt)
+static void tick(board_t *b, double t, double dt)
 {
     if (b->recording && !b->rec_paused && b->rec_file) {
         static const char zeros[65536];
@@ -203,9 +203,9 @@ static void tick(board_t *b, double dt)
             post(b->play_hwnd, b->play_msg, 0, (long)(intptr_t)&low->events);
         }
     }
-    if (b->showing && now() >= b->show_until)
+    if (b->showing && t >= b->show_until)
         b->showing = 0;
-    if (!b->removed && b->unplug_at && now() >= b->unplug_at) {
+    if (!b->removed && b->unplug_at && t >= b->unplug_at) {
         b->removed = 1;
         post(b->msg_hwnd, b->remove_msg, 0, 0);
     }
@@ -228,7 +228,7 @@ static void *work(void *arg)
         running = 0;
         for (i = 0; i < MAX_BOARDS; i++)
             if (boards[i].init) {
-                tick(&boards[i], t - last);
+                tick(&boards[i], t, t - last);
                 running = 1;
             }
         last = t;
