@@ -1,7 +1,6 @@
 # Builds the board stand-in, the form and its tests, and runs the tests or the program under Xvfb.
 OUT = src/bin/Debug/net48
 XUNIT = $(or $(NUGET_PACKAGES),$(HOME)/.nuget/packages)/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
-export MONO_IOMAP = all
 export LD_LIBRARY_PATH := $(CURDIR)/stubs/mid2246:$(LD_LIBRARY_PATH)
 
 all: stubs/mid2246/libmid2246_vb.so
