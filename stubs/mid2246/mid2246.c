@@ -116,6 +116,12 @@ static void post(intptr_t hwnd, long msg, long wparam, long lparam)
         queue[queued++] = (post_t){hwnd, msg, wparam, lparam};
 }
 
+static int is_file(const char *path)
+{
+    struct stat st;
+    return stat(path, &st) == 0 && S_ISREG(st.st_mode);
+}
+
 static long low_name(const char *name)
 {
     char *slot = low->names[next_name++ % NAME_SLOTS];
@@ -809,13 +815,12 @@ int32_t SN_DisplaySnapshotW(const char *name, int32_t seconds, int32_t id)
 {
     static const char *ext[] = {"", ".jpg", ".bmp", ".ppm"};
     char path[NAME_LEN + 8];
-    struct stat st;
     int i;
     BOARD(id)
     rc = ERR_INVALIDFILE;
     for (i = 0; i < 4 && rc; i++) {
         snprintf(path, sizeof path, "%s%s", name, ext[i]);
-        if (stat(path, &st) == 0 && S_ISREG(st.st_mode)) {
+        if (is_file(path)) {
             b->showing = 1;
             b->show_until = now() + seconds;
             rc = SUCCESS;
@@ -884,7 +889,6 @@ int32_t SN_GetRecordVideoStream(int32_t *video, int32_t id)
 /* ---- overlays ---- */
 static int set_overlay(board_t *b, int idx, int kind, int x, int y, const char *value, int region)
 {
-    struct stat st;
     int i;
     if (idx < 0)
         for (i = 0; i < NUM_OVERLAYS && idx < 0; i++)
@@ -892,7 +896,7 @@ static int set_overlay(board_t *b, int idx, int kind, int x, int y, const char *
                 idx = i;
     if (idx < 0 || idx >= NUM_OVERLAYS)
         return b->ovl_error = idx < 0 ? ERR_NOMEM : ERR_INVALIDPARAM;
-    if (kind == OVL_IMAGE && (stat(value, &st) != 0 || !S_ISREG(st.st_mode)))
+    if (kind == OVL_IMAGE && !is_file(value))
         return b->ovl_error = ERR_INVALIDFILE;
     b->ovl[idx] = (overlay){kind, region, x, y, ""};
     snprintf(b->ovl[idx].value, NAME_LEN, "%s", value);
