@@ -93,7 +93,7 @@ Public Class Harness
 
     Private Sub Answer(sender As Object, e As EventArgs)
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-            If TypeOf f Is Demo OrElse Not f.Visible Then Continue For
+            If TypeOf f Is Demo OrElse Not f.Visible OrElse Not f.Modal Then Continue For
             Dim text = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
             If text IsNot Nothing Then
                 Boxes.Add(f.Text & ": " & CStr(text.GetValue(f)))

@@ -18,9 +18,8 @@ Public Class SnapshotTests
     Public Sub SnapshotNamesAutomaticOrWithoutDigits()
         Using h As New Harness()
             h.Form.SnapshotRadio.Checked = True
-            h.Form.TakeSnapBtn.PerformClick()
+            Assert.EndsWith("snåpshot0000.bmp", h.Snapshot(""))
             Assert.Equal("c:\snåpshot0000", h.Form.FileName.Text)
-            Assert.True(h.WaitFor(Function() Directory.GetFiles(h.Folder).Any(Function(f) f.EndsWith("snåpshot0000.bmp"))))
             Assert.Equal("shot.bmp", Path.GetFileName(h.Snapshot("shot")))
         End Using
     End Sub
