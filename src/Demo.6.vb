@@ -734,14 +734,14 @@ Partial Public Class Demo
             SnapNumber += 1
         Else
             m_SnapData.filename = m_sFilenameSnap
-            ' A user name has its extension dropped. The text from the first digit to the end is
-            ' parsed and replaced with the next number as four digits, so "c:\shot0007.bmp"
-            ' becomes "c:\shot0008".
+            ' A user name has its extension dropped. The text from the first digit of the file name
+            ' (after the last folder separator) to the end is parsed and replaced with the next
+            ' number as four digits, so "c:\shots2\shot0007.bmp" becomes "c:\shots2\shot0008".
             rc = m_SnapData.filename.LastIndexOf(".")
             If (rc <> -1) Then
                 m_SnapData.filename = m_SnapData.filename.Remove(rc, m_SnapData.filename.Length - rc)
             End If
-            rc = m_SnapData.filename.IndexOfAny("0123456789")
+            rc = m_SnapData.filename.IndexOfAny("0123456789", m_SnapData.filename.LastIndexOfAny("\/") + 1)
 
             Try
                 ' With no digit, rc is -1, so Substring throws and the numbering restarts at 0.

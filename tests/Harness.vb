@@ -82,7 +82,7 @@ Public Class Harness
         Return file
     End Function
 
-    Private Function SnapThreadAlive() As Boolean
+    Public Function SnapThreadAlive() As Boolean
         Dim t = CType(Field("m_ThreadSnap"), Threading.Thread)
         Return t IsNot Nothing AndAlso t.IsAlive
     End Function

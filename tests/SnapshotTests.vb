@@ -10,7 +10,9 @@ Public Class SnapshotTests
             Assert.True(File.Exists("shot0008.jpg"))
             Assert.Equal("shot0008", h.Form.FileName.Text)
             h.Form.TakeSnapBtn.PerformClick()
-            Assert.True(h.WaitFor(Function() File.Exists("shot0009.bmp")))
+            Assert.True(h.WaitFor(Function() File.Exists("shot0009.bmp") AndAlso Not h.SnapThreadAlive()))
+            Directory.CreateDirectory("take2")
+            Assert.EndsWith("take2/shot0008.bmp", h.Snapshot("take2/shot0007"))
         End Using
     End Sub
 
