@@ -99,8 +99,8 @@ Partial Public Class Demo
 
         Public Sub SetBackcolor(ByVal Backcolor As Integer)
             ovlStruct(IdxOvlBackcolor) = Backcolor And &HFF
-            ovlStruct(IdxOvlBackcolor + 1) = (Backcolor / &H100) And &HFF
-            ovlStruct(IdxOvlBackcolor + 2) = (Backcolor / &H10000) And &HFF
+            ovlStruct(IdxOvlBackcolor + 1) = (Backcolor \ &H100) And &HFF
+            ovlStruct(IdxOvlBackcolor + 2) = (Backcolor \ &H10000) And &HFF
             ovlStruct(IdxOvlBackcolor + 3) = 0
         End Sub
 

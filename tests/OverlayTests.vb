@@ -41,10 +41,13 @@ Public Class OverlayTests
             h.Form.OvlTxtColorBtn.PerformClick()
             Assert.Equal(RGB(255, 16, 32), h.Field("m_txtColor"))
             h.Form.OvlTransparentTxtBackChk.Checked = True
-            h.ColorAnswer = Drawing.Color.FromArgb(1, 2, 3)
+            h.ColorAnswer = Drawing.Color.FromArgb(200, 150, 3)
             h.Form.OvlTxtBackColorBtn.PerformClick()
-            Assert.Equal(RGB(1, 2, 3), h.Field("m_backColor"))
+            Assert.Equal(RGB(200, 150, 3), h.Field("m_backColor"))
             Assert.False(h.Form.OvlTransparentTxtBackChk.Checked)
+            Dim caption As New Demo.overlay_text_t()
+            caption.SetBackcolor(h.Field("m_backColor"))
+            Assert.Equal(New Byte() {200, 150, 3, 0}, caption.GetOvlBytes().Skip(&H208).Take(4))
         End Using
     End Sub
 
