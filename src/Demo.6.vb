@@ -767,6 +767,7 @@ Partial Public Class Demo
         ' starts.
         m_SnapData.freezetime = m_iFreezeTime
         m_SnapData.board_idx = m_iBoard
+        m_SnapData.merge_method = MergeFields.SelectedIndex
 
 
         m_ThreadSnap = New Threading.Thread(AddressOf ThreadSnapshotFunc)
@@ -788,7 +789,7 @@ Partial Public Class Demo
         bAllowOverwrite = 0
 
         ' The custom merge method (index 4) is registered again before every snapshot.
-        If MergeFields.SelectedIndex = 4 Then
+        If m_SnapData.merge_method = 4 Then
             SN_SetMergeMethod(4, New MergeCallBack(AddressOf CMerge.CustMergeCallBack), m_iBoard)
         End If
 

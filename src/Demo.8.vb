@@ -34,6 +34,7 @@ Partial Public Class Demo
         Dim filename As String
         Dim freezetime As Integer
         Dim board_idx As Integer
+        Dim merge_method As Integer
     End Structure
 
     Public Class overlay_text_t
