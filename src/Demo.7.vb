@@ -561,21 +561,21 @@ Partial Public Class Demo
 #Region "Set audio input options"
 
     ''' <summary>
-    ''' This runs on Leave, when focus moves off the button, not when its check changes.
+    ''' This runs on Click, so only the button the user chooses sends its input.
     ''' </summary>
-    Private Sub RadioLineIn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioLineIn.Leave
+    Private Sub RadioLineIn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioLineIn.Click
         Dim option_val As Integer = 0   ' Line input
 
         SN_SetAudioInput(MID2246_AUDIO_LINE, option_val, m_iBoard)
     End Sub
 
-    Private Sub RadioMicIn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMicIn.Leave
+    Private Sub RadioMicIn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMicIn.Click
         Dim option_val As Integer = 0   ' No mic boost
 
         SN_SetAudioInput(MID2246_AUDIO_MIC, option_val, m_iBoard)
     End Sub
 
-    Private Sub RadioMicWithBoost_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMicWithBoost.Leave
+    Private Sub RadioMicWithBoost_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMicWithBoost.Click
         Dim option_val As Integer = 1   ' Mic Boost
 
         SN_SetAudioInput(MID2246_AUDIO_MIC, option_val, m_iBoard)

@@ -13,10 +13,10 @@ Public Class OutputTests
     End Sub
 
     <Fact>
-    Public Sub AudioInputIsSentOnLeave()
+    Public Sub AudioInputIsSentOnClick()
         Using h As New Harness()
             For Each radio In {h.Form.RadioMicIn, h.Form.RadioMicWithBoost, h.Form.RadioLineIn}
-                Harness.Raise(radio, "Leave")
+                radio.PerformClick()
             Next
             h.Pump(100)
             Assert.Empty(h.Boxes)
