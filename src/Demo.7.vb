@@ -39,7 +39,7 @@ Partial Public Class Demo
             dummy = utf8.GetBytes(tbname, 0, tbname.Length, tbUtf8, 0)
             tbUtf8(tblen) = 0
             i = SN_OverlayImage(m_OvlX, m_OvlY, tbUtf8(0), regnflag, m_iBoard)
-            i = SN_UpdateOverlay(m_iBoard)
+            i = i Or SN_UpdateOverlay(m_iBoard)
             If i <> 0 Then
                 MessageBox.Show("Out of caption memory or other error", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
