@@ -772,7 +772,7 @@ Partial Public Class Demo
 		Me.OvlFontSz.Name = "OvlFontSz"
 		Me.OvlFontSz.Size = New System.Drawing.Size(24, 20)
 		Me.OvlFontSz.TabIndex = 3
-		Me.OvlFontSz.Text = "30"
+		Me.OvlFontSz.Text = "18"
 		'
 		'InputList
 		'

@@ -809,7 +809,7 @@ Partial Public Class Demo
             rc = Integer.Parse(TextData)
         Catch ex As Exception
             rc = 18
-            OvlFontSz.SelectedText = "30"
+            OvlFontSz.SelectedText = "18"
         End Try
 
         m_iFontSize = rc
@@ -824,8 +824,8 @@ Partial Public Class Demo
         Try
             rc = Integer.Parse(TextData)
         Catch ex As Exception
-            rc = 18
-            OvlX.SelectedText = "30"
+            rc = 100
+            OvlX.SelectedText = "100"
         End Try
 
         m_OvlX = rc
@@ -840,8 +840,8 @@ Partial Public Class Demo
         Try
             rc = Integer.Parse(TextData)
         Catch ex As Exception
-            rc = 18
-            OvlY.SelectedText = "30"
+            rc = 100
+            OvlY.SelectedText = "100"
         End Try
 
         m_OvlY = rc
