@@ -8,14 +8,14 @@ Partial Public Class Demo
     Protected Overrides Sub WndProc(ByRef m As Message)
         Select Case (m.Msg)
             ' This id is the one passed to SN_Initialize for each board in Demo_Load.
-            Case 32769
+            Case WM_DEVSURPRISEREMOVAL
             Call OnDevSurpriseRemoval(m)
 
             ' This id is the one registered with SN_SetNotifyAtRecordEnd in StartRecBtn_Click.
-            Case 32770
+            Case WM_RECDONE
             Call OnRecordDone(m)
 
-            Case 32771
+            Case WM_PLAYEVENT
             Call OnPlayEvent(m)
 
         End Select
@@ -85,15 +85,15 @@ Partial Public Class Demo
         termreason = termreason & ". Recording stopped because "
         'cast to specific integer type to get value
         Select Case m.WParam.ToInt32()
-            Case 1
+            Case MID2246_RC_OUTSPACE
                 termreason = termreason & "out of space on disk"
-            Case 2
+            Case MID2246_RC_RECTIME
                 termreason = termreason & "record time specified exceeded"
-            Case 3
+            Case MID2246_RC_MANUALSTOP
                 termreason = termreason & "manually stopped"
-            Case 4
+            Case MID2246_RC_RECCLIPSIZE
                 termreason = termreason & "clip size exceeded, starting new clip"
-            Case 5
+            Case MID2246_RC_RECCLIPSIZEANDSTOP
                 termreason = termreason & "clip size exceeded, recording stopped"
             Case Else
                 termreason = termreason & "unknown"
@@ -101,7 +101,7 @@ Partial Public Class Demo
 
         MessageBox.Show(termreason, "Finished Recording", MessageBoxButtons.OK, MessageBoxIcon.Information)
         ' Remove unneeded notifications from SN_SetNotifyAtRecordEnd()
-        If m.WParam.ToInt32() <> 4 Then
+        If m.WParam.ToInt32() <> MID2246_RC_RECCLIPSIZE Then
             SN_SetNotifyAtRecordEnd(IntPtr.Zero, 0, m_iBoard)
         End If
         Return 0
@@ -133,7 +133,7 @@ Partial Public Class Demo
         pMe.FreeEventParams(param1, param2, param3)
 
         ' A graph event has happened... see EC_ definitions in dxmedia.h
-        If (param1 = 1) Then  ' Ignore all other events
+        If (param1 = EC_COMPLETE) Then  ' Ignore all other events
 
             ' A file playback has finished
             event_str = "Finished Playing File"
@@ -174,7 +174,7 @@ Partial Public Class Demo
             For i = 0 To numboards - 1
                 boardname = String.Format("Board {0}", i)
                 Me.m_lstBoards.Add(boardname)
-                rc = SN_Initialize(Me.m_vidWin.Handle, Me.Handle, 32769, i)
+                rc = SN_Initialize(Me.m_vidWin.Handle, Me.Handle, WM_DEVSURPRISEREMOVAL, i)
             Next i
             BoardList.Items.AddRange(m_lstBoards.ToArray())
             'Just work with board 0 for simplicity
@@ -201,9 +201,9 @@ Partial Public Class Demo
             MergeFields.Items.AddRange(m_cmbMergeFields.ToArray())
             MergeFields.Text = CStr(m_cmbMergeFields(2))
             MergeFields.SelectedIndex = 2
-            ' The index passed to SN_SetMergeMethod is the combo position, so 2 here matches the
-            ' "Merge" entry selected above.
-            SN_SetMergeMethod(2, New MergeCallBack(AddressOf CMerge.CustMergeCallBack), m_iBoard)
+            ' The index passed to SN_SetMergeMethod is the combo position, so MID2246_FIELDALG_MERGE
+            ' here matches the "Merge" entry selected above.
+            SN_SetMergeMethod(MID2246_FIELDALG_MERGE, New MergeCallBack(AddressOf CMerge.CustMergeCallBack), m_iBoard)
 
             sz = Size
             rect = Rectangle.FromLTRB(STARTL_POSITION, STARTT_POSITION, 590, STARTB_POSITION)
@@ -219,7 +219,7 @@ Partial Public Class Demo
             DisplayVideo.Checked = (m_bVidRender <> 0)
 
             AudioVideoRadio.Checked = True
-            SN_SetRecordMode(0, m_iBoard)
+            SN_SetRecordMode(MID2246_REC_MUX, m_iBoard)
 
             m_iPlaybackRate = 1.0
             m_bPaused = 0
@@ -227,7 +227,7 @@ Partial Public Class Demo
             speed_str = String.Format("x{0:0.0}", m_iPlaybackRate)
             PlaySpeedLbl.Text = speed_str
 
-            m_input = 0
+            m_input = MID2246_SOURCE_COMPOSITE_0
             m_bColorbars = 0
             m_cmbSource.Add("Composite 0")
             m_cmbSource.Add("Composite 1")
@@ -246,8 +246,8 @@ Partial Public Class Demo
             Channel.SelectedIndex = 0
             Channel.Text = CStr(Channel.Items(0))
 
-            ' 2 goes with the NTSC radio and 1 with PAL, the same values the radio handlers send.
-            m_vidsys = 2
+            ' NTSC goes with the NTSC radio, the same value its radio handler sends.
+            m_vidsys = MID2246_VIDSYS_NTSC
             SN_SetVidSys(m_vidsys, m_iBoard)
             RadioNTSC.Checked = True
 
@@ -257,7 +257,7 @@ Partial Public Class Demo
             m_mpgcfg.bitrate = 2000000
             m_mpgcfg.vbr = 0
             m_mpgcfg.max_vbr_bitrate = 0
-            m_mpgcfg.framerate = 0
+            m_mpgcfg.framerate = MID2246_FRAMERATE_DEFAULT
             RadioMPEG4.Checked = True
             SN_SetMpegConfig(m_mpgcfg, m_iBoard)
             BitRate.SelectedText = m_mpgcfg.bitrate.ToString()
@@ -282,7 +282,7 @@ Partial Public Class Demo
             m_iRecLenSel = 0
             BreakRecOnManualRadio.Checked = True
 
-            SN_SetAudioInput(0, 0, m_iBoard)
+            SN_SetAudioInput(MID2246_AUDIO_LINE, 0, m_iBoard)
             RadioLineIn.Checked = True
 
             CheckOutDVITest.CheckState = CheckState.Unchecked
@@ -292,8 +292,9 @@ Partial Public Class Demo
             m_cmbDVIOut.Add("720 x 576")
             m_cmbDVIOut.Add("1920x1080")
             SelDVIOut.Items.AddRange(m_cmbDVIOut.ToArray())
-            ' Index 4 is the "1920x1080" entry. SN_SetDvi receives the list index, not the text.
-            dvi_idx = 4
+            ' MID2246_DVIRES_W1920H1080 is the "1920x1080" entry. SN_SetDvi receives the list index,
+            ' not the text.
+            dvi_idx = MID2246_DVIRES_W1920H1080
             SelDVIOut.SelectedIndex = dvi_idx
             SelDVIOut.Text = CStr(m_cmbDVIOut(CInt(dvi_idx)))
             dvi_test = 0
@@ -419,7 +420,7 @@ Partial Public Class Demo
     Private Sub RadioNTSC_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioNTSC.Click
         Dim rc As Int32
 
-        m_vidsys = 2
+        m_vidsys = MID2246_VIDSYS_NTSC
         rc = SN_SetVidSys(m_vidsys, m_iBoard)
 
     End Sub
@@ -427,7 +428,7 @@ Partial Public Class Demo
     Private Sub RadioPAL_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioPAL.Click
         Dim rc As Int32
 
-        m_vidsys = 1
+        m_vidsys = MID2246_VIDSYS_PAL
         'Must set video input prior to starting the run for it to take effect
         rc = SN_SetVidSys(m_vidsys, m_iBoard)
     End Sub
@@ -641,7 +642,7 @@ Partial Public Class Demo
         ' This registration is removed by OnRecordDone for every reason except a clip rollover.
         If (m_iRecLenMax <> 0) Then
             'Notifies the user when recording is reached
-            SN_SetNotifyAtRecordEnd(Me.Handle, 32770, m_iBoard)
+            SN_SetNotifyAtRecordEnd(Me.Handle, WM_RECDONE, m_iBoard)
         End If
 
         ' m_iRecLenSel is 1 for "break on length" and 0 for manual, and it is passed as the third
@@ -788,9 +789,9 @@ Partial Public Class Demo
         queue_size = 100
         bAllowOverwrite = 0
 
-        ' The custom merge method (index 4) is registered again before every snapshot.
-        If m_SnapData.merge_method = 4 Then
-            SN_SetMergeMethod(4, New MergeCallBack(AddressOf CMerge.CustMergeCallBack), m_iBoard)
+        ' The custom merge method is registered again before every snapshot.
+        If m_SnapData.merge_method = MID2246_FIELDALG_CUST Then
+            SN_SetMergeMethod(MID2246_FIELDALG_CUST, New MergeCallBack(AddressOf CMerge.CustMergeCallBack), m_iBoard)
         End If
 
         snap_rc = SN_SnapshotToFileW(m_SnapData.filename, 3, m_SnapData.freezetime, bLeadinFilter, queue_size, bAllowOverwrite, m_SnapData.board_idx)
@@ -993,13 +994,13 @@ Partial Public Class Demo
         ' Target flags combine: 1 is the monitor, 2 the MPEG stream and 4 snapshots. With all
         ' three checked the value is 7.
         If (OvlMPEGRegnChk.Checked = True) Then
-            whichwindow = whichwindow Or 2
+            whichwindow = whichwindow Or MID2246_REGION_MPEG
         End If
         If (OvlSnapRegnChk.Checked = True) Then
-            whichwindow = whichwindow Or 4
+            whichwindow = whichwindow Or MID2246_REGION_STILL
         End If
         If (OvlMonitorRegnChk.Checked = True) Then
-            whichwindow = whichwindow Or 1
+            whichwindow = whichwindow Or MID2246_REGION_MONITOR
         End If
 
         buffer = s.GetOvlBytes()

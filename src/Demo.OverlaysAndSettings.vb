@@ -655,16 +655,16 @@ Partial Public Class Demo
         End If
     End Sub
     Private Sub AspectRatioBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AspectRatioBtn.Click
-        ' The current value is sent before it is flipped, so the first click sends 0 and the next
-        ' sends 1.
-        Static aspectRatio As Integer = 0
+        ' The current value is sent before it is flipped, so the first click sends
+        ' MID2246_ASPECT_NONE and the next sends MID2246_ASPECT_CONST.
+        Static aspectRatio As Integer = MID2246_ASPECT_NONE
 
         SN_SetAspectRatio(aspectRatio, m_iBoard)
-        If aspectRatio = 0 Then
-            aspectRatio = 1
+        If aspectRatio = MID2246_ASPECT_NONE Then
+            aspectRatio = MID2246_ASPECT_CONST
 
         Else
-            aspectRatio = 0
+            aspectRatio = MID2246_ASPECT_NONE
         End If
     End Sub
 #End Region
@@ -728,19 +728,20 @@ Partial Public Class Demo
 #Region "Set record mode"
 
     ''' <summary>
-    ''' Runs on Enter, when the button gains focus. The record mode values used here are 0 for audio
-    ''' and video, 1 for video only and 2 for audio only.
+    ''' Runs on Enter, when the button gains focus. The record mode values used here are
+    ''' MID2246_REC_MUX for audio and video, MID2246_REC_VES for video only and
+    ''' MID2246_REC_AUDIOWAVE for audio only.
     ''' </summary>
     Private Sub VideoOnlyRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VideoOnlyRadio.Enter
-        SN_SetRecordMode(1, m_iBoard)
+        SN_SetRecordMode(MID2246_REC_VES, m_iBoard)
     End Sub
 
     Private Sub AudioOnlyRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AudioOnlyRadio.Enter
-        SN_SetRecordMode(2, m_iBoard)
+        SN_SetRecordMode(MID2246_REC_AUDIOWAVE, m_iBoard)
     End Sub
 
     Private Sub AudioVideoRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AudioVideoRadio.Enter
-        SN_SetRecordMode(0, m_iBoard)
+        SN_SetRecordMode(MID2246_REC_MUX, m_iBoard)
     End Sub
 
 #End Region
