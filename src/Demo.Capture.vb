@@ -252,7 +252,7 @@ Partial Public Class Demo
             RadioNTSC.Checked = True
 
             m_mpgcfg.mpeg = 4
-            ' 2000000 lies inside the range BitRate_TextChanged accepts, and it is also that
+            ' 2000000 lies inside the range BitRate_Leave accepts, and it is also that
             ' handler's fallback.
             m_mpgcfg.bitrate = 2000000
             m_mpgcfg.vbr = 0
@@ -417,7 +417,7 @@ Partial Public Class Demo
     ''' This handles Click rather than CheckedChanged, so setting Checked in code (as Demo_Load
     ''' does) does not send anything to the board.
     ''' </summary>
-    Private Sub RadioNTSC_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioNTSC.Click
+    Private Sub RadioNTSC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioNTSC.Click
         Dim rc As Int32
 
         m_vidsys = MID2246_VIDSYS_NTSC
@@ -425,7 +425,7 @@ Partial Public Class Demo
 
     End Sub
 
-    Private Sub RadioPAL_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioPAL.Click
+    Private Sub RadioPAL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioPAL.Click
         Dim rc As Int32
 
         m_vidsys = MID2246_VIDSYS_PAL
@@ -450,7 +450,7 @@ Partial Public Class Demo
     ''' Runs when focus leaves the box. Values must lie strictly between 100000 and 10000000. For
     ''' example 100000 itself is rejected and replaced by 2000000.
     ''' </summary>
-    Private Sub BitRate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BitRate.Leave
+    Private Sub BitRate_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BitRate.Leave
         Dim rc As Int32
         BitRate.SelectAll()
         Dim TextData As String = BitRate.SelectedText
@@ -604,7 +604,7 @@ Partial Public Class Demo
     ''' A value that does not parse becomes 0. With 0 no record-end notification is registered in
     ''' StartRecBtn_Click.
     ''' </summary>
-    Private Sub RecLenMax_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecLenMax.Leave
+    Private Sub RecLenMax_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecLenMax.Leave
         Dim rc As Int32
 
         RecLenMax.SelectAll()
@@ -686,7 +686,7 @@ Partial Public Class Demo
     ''' The 100 fallback matches the start value set in Demo_Load. The value is used by the next
     ''' snapshot.
     ''' </summary>
-    Private Sub FreezeTime_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FreezeTime.Leave
+    Private Sub FreezeTime_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FreezeTime.Leave
         Dim rc As Int32
 
         FreezeTime.SelectAll()
@@ -800,7 +800,7 @@ Partial Public Class Demo
     ''' <summary>
     ''' The value is stored when focus leaves the box, not on each keystroke.
     ''' </summary>
-    Private Sub OvlFontSz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OvlFontSz.Leave
+    Private Sub OvlFontSz_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OvlFontSz.Leave
         Dim rc As Integer
 
         OvlFontSz.SelectAll()
@@ -816,7 +816,7 @@ Partial Public Class Demo
         m_iFontSize = rc
     End Sub
 
-    Private Sub OvlX_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OvlX.Leave
+    Private Sub OvlX_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OvlX.Leave
         Dim rc As Integer
 
         OvlX.SelectAll()
@@ -832,7 +832,7 @@ Partial Public Class Demo
         m_OvlX = rc
     End Sub
 
-    Private Sub OvlY_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OvlY.Leave
+    Private Sub OvlY_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OvlY.Leave
         Dim rc As Integer
 
         OvlY.SelectAll()

@@ -563,19 +563,19 @@ Partial Public Class Demo
     ''' <summary>
     ''' This runs on Click, so only the button the user chooses sends its input.
     ''' </summary>
-    Private Sub RadioLineIn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioLineIn.Click
+    Private Sub RadioLineIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioLineIn.Click
         Dim option_val As Integer = 0   ' Line input
 
         SN_SetAudioInput(MID2246_AUDIO_LINE, option_val, m_iBoard)
     End Sub
 
-    Private Sub RadioMicIn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMicIn.Click
+    Private Sub RadioMicIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMicIn.Click
         Dim option_val As Integer = 0   ' No mic boost
 
         SN_SetAudioInput(MID2246_AUDIO_MIC, option_val, m_iBoard)
     End Sub
 
-    Private Sub RadioMicWithBoost_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMicWithBoost.Click
+    Private Sub RadioMicWithBoost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMicWithBoost.Click
         Dim option_val As Integer = 1   ' Mic Boost
 
         SN_SetAudioInput(MID2246_AUDIO_MIC, option_val, m_iBoard)
@@ -732,15 +732,15 @@ Partial Public Class Demo
     ''' MID2246_REC_MUX for audio and video, MID2246_REC_VES for video only and
     ''' MID2246_REC_AUDIOWAVE for audio only.
     ''' </summary>
-    Private Sub VideoOnlyRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VideoOnlyRadio.Enter
+    Private Sub VideoOnlyRadio_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VideoOnlyRadio.Enter
         SN_SetRecordMode(MID2246_REC_VES, m_iBoard)
     End Sub
 
-    Private Sub AudioOnlyRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AudioOnlyRadio.Enter
+    Private Sub AudioOnlyRadio_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AudioOnlyRadio.Enter
         SN_SetRecordMode(MID2246_REC_AUDIOWAVE, m_iBoard)
     End Sub
 
-    Private Sub AudioVideoRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AudioVideoRadio.Enter
+    Private Sub AudioVideoRadio_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AudioVideoRadio.Enter
         SN_SetRecordMode(MID2246_REC_MUX, m_iBoard)
     End Sub
 
@@ -752,7 +752,7 @@ Partial Public Class Demo
     ''' Runs on Leave, so the typed name is stored for whichever kind is selected only when focus
     ''' leaves the box.
     ''' </summary>
-    Private Sub FileName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileName.Leave
+    Private Sub FileName_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileName.Leave
         If VidNameRadio.Checked Then
             m_sFilenameVid = FileName.Text
         Else
@@ -822,7 +822,7 @@ Partial Public Class Demo
 
 #Region "Show and stop showing images or video on screen"
 
-    Private Sub ShowPicDuration_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShowPicDuration.Leave
+    Private Sub ShowPicDuration_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShowPicDuration.Leave
 
         m_iDisplayTime = ParseInt(sender, 4)    'Default to a 4 second image display time.
 
@@ -919,7 +919,7 @@ Partial Public Class Demo
 #End Region
 
 #Region "GPIO interface functions"
-    Private Sub GPIOOutVal_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles GPIOOutVal.Leave
+    Private Sub GPIOOutVal_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles GPIOOutVal.Leave
         ' The value is only stored here. It reaches the board when the Set button is clicked.
         m_GPOutData = ParseInt(sender, 0)
     End Sub
