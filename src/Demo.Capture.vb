@@ -63,7 +63,7 @@ Partial Public Class Demo
         Dim filename_str As New String(" "c, 256)
         Dim unicode_str As String = New String(" "c, 256)
         Dim ByteArray As Byte()
-        Dim ASCIIBytes As Byte()
+        Dim UnicodeBytes As Byte()
         Dim i As Integer
 
         'Convert LParam to a .NET String
@@ -77,8 +77,8 @@ Partial Public Class Demo
             rc = AscW(filename_str.Chars(i))
             ByteArray(i) = CByte(rc)
         Next
-        ASCIIBytes = System.Text.Encoding.Convert(System.Text.Encoding.UTF8, System.Text.Encoding.Unicode, ByteArray)
-        unicode_str = System.Text.Encoding.Unicode.GetString(ASCIIBytes)
+        UnicodeBytes = System.Text.Encoding.Convert(System.Text.Encoding.UTF8, System.Text.Encoding.Unicode, ByteArray)
+        unicode_str = System.Text.Encoding.Unicode.GetString(UnicodeBytes)
 
         termreason = "Finished Recording "
         termreason = termreason & unicode_str
@@ -221,10 +221,10 @@ Partial Public Class Demo
             AudioVideoRadio.Checked = True
             SN_SetRecordMode(MID2246_REC_MUX, m_iBoard)
 
-            m_iPlaybackRate = 1.0
+            m_dPlaybackRate = 1.0
             m_bPaused = 0
             m_iDisplayTime = 4
-            speed_str = String.Format("x{0:0.0}", m_iPlaybackRate)
+            speed_str = String.Format("x{0:0.0}", m_dPlaybackRate)
             PlaySpeedLbl.Text = speed_str
 
             m_input = MID2246_SOURCE_COMPOSITE_0
@@ -331,24 +331,24 @@ Partial Public Class Demo
 
 
         Dim version_string As String
+        Dim fpga_string As String
         Dim driver_string As String
-        Dim tempstr As String
         Dim board_rev As Int32
-        Dim ptrversion As System.IntPtr
         Dim ptrdriver As System.IntPtr
+        Dim ptrfpga As System.IntPtr
         Dim rc As Integer
 
-        Call SN_GetVersion(ptrversion, ptrdriver, board_rev, m_iBoard)
-        tempstr = System.Runtime.InteropServices.Marshal.PtrToStringAnsi(ptrversion)
+        Call SN_GetVersion(ptrdriver, ptrfpga, board_rev, m_iBoard)
         driver_string = System.Runtime.InteropServices.Marshal.PtrToStringAnsi(ptrdriver)
+        fpga_string = System.Runtime.InteropServices.Marshal.PtrToStringAnsi(ptrfpga)
 
         ' The "$" markers are stripped below, so this line shows as "Demo Release: Ver.1.0.3 ".
         ' Any "$" in the driver strings is stripped too.
         version_string = "Demo $Release: Ver.1.0.3 $"
         version_string &= ControlChars.Cr
-        version_string &= tempstr
-        version_string &= ControlChars.Cr
         version_string &= driver_string
+        version_string &= ControlChars.Cr
+        version_string &= fpga_string
         version_string &= ControlChars.Cr
         ' A revision of 0 or less adds no board text.
         If (board_rev = 1) Then
@@ -781,20 +781,20 @@ Partial Public Class Demo
 
     Public Sub ThreadSnapshotFunc() ' to allow us to return control to the GUI ASAP
 
-        Dim bAllowOverwrite As Int32
-        Dim queue_size As Int32
+        Dim cust_merge_size As Int32
+        Dim quality As Int32
         Dim snap_rc As Int32
-        Dim bLeadinFilter As Int32 = 0
+        Dim bWait As Int32 = 0
 
-        queue_size = 100
-        bAllowOverwrite = 0
+        quality = 100
+        cust_merge_size = 0
 
         ' The custom merge method is registered again before every snapshot.
         If m_SnapData.merge_method = MID2246_FIELDALG_CUST Then
             SN_SetMergeMethod(MID2246_FIELDALG_CUST, New MergeCallBack(AddressOf CMerge.CustMergeCallBack), m_iBoard)
         End If
 
-        snap_rc = SN_SnapshotToFileW(m_SnapData.filename, 3, m_SnapData.freezetime, bLeadinFilter, queue_size, bAllowOverwrite, m_SnapData.board_idx)
+        snap_rc = SN_SnapshotToFileW(m_SnapData.filename, 3, m_SnapData.freezetime, bWait, quality, cust_merge_size, m_SnapData.board_idx)
         Return
     End Sub
     ''' <summary>

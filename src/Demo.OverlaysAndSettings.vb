@@ -63,7 +63,7 @@ Partial Public Class Demo
     Private Sub OvlListBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OvlListBtn.Click
         Dim temp As String
         Dim caplist As String = ""
-        Dim caplen As Integer
+        Dim groupnum As Integer
         Dim ovltype As Integer
         Dim regionnum As Integer
         Dim ovlValue As String
@@ -75,7 +75,7 @@ Partial Public Class Demo
 
         ' Overlay slots 0 to 7 are listed, matching the indices the demo thread uses.
         For capnum = 0 To 7
-            SN_GetOverlayIdx(capnum, ovltype, regionnum, caplen, xpos, ypos, textptr, m_iBoard)
+            SN_GetOverlayIdx(capnum, ovltype, regionnum, groupnum, xpos, ypos, textptr, m_iBoard)
             If ovltype = SN_TEXT Then
                 typetxt = "Text "
             ElseIf ovltype = SN_IMAGE Then
@@ -90,7 +90,7 @@ Partial Public Class Demo
                             xpos.ToString("d4"), _
                             ypos.ToString("d4"), _
                             regionnum.ToString("d1"), _
-                            caplen.ToString("d1"))
+                            groupnum.ToString("d1"))
             ' The value is read for every slot but only shown for text and image slots.
             ovlValue = Marshal.PtrToStringAnsi(textptr)
             If ovltype = SN_TEXT Or ovltype = SN_IMAGE Then
@@ -564,21 +564,21 @@ Partial Public Class Demo
     ''' This runs on Click, so only the button the user chooses sends its input.
     ''' </summary>
     Private Sub RadioLineIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioLineIn.Click
-        Dim option_val As Integer = 0   ' Line input
+        Dim micBoost As Integer = 0   ' No mic boost on line input
 
-        SN_SetAudioInput(MID2246_AUDIO_LINE, option_val, m_iBoard)
+        SN_SetAudioInput(MID2246_AUDIO_LINE, micBoost, m_iBoard)
     End Sub
 
     Private Sub RadioMicIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMicIn.Click
-        Dim option_val As Integer = 0   ' No mic boost
+        Dim micBoost As Integer = 0   ' No mic boost
 
-        SN_SetAudioInput(MID2246_AUDIO_MIC, option_val, m_iBoard)
+        SN_SetAudioInput(MID2246_AUDIO_MIC, micBoost, m_iBoard)
     End Sub
 
     Private Sub RadioMicWithBoost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMicWithBoost.Click
-        Dim option_val As Integer = 1   ' Mic Boost
+        Dim micBoost As Integer = 1   ' Mic Boost
 
-        SN_SetAudioInput(MID2246_AUDIO_MIC, option_val, m_iBoard)
+        SN_SetAudioInput(MID2246_AUDIO_MIC, micBoost, m_iBoard)
     End Sub
 
 #End Region
@@ -634,24 +634,24 @@ Partial Public Class Demo
     End Sub
     Private Sub SwapWindBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SwapWindBtn.Click
         ' Static keeps the value between clicks, so each click alternates between the two windows.
-        Static sdiNum As Integer = 0
+        Static winNum As Integer = 0
         Dim rect As Rectangle
         Dim rect2 As Rectangle
         rect = Me.DesktopBounds
 
-        If sdiNum = 0 Then
+        If winNum = 0 Then
 
             ' The new window is shown before its handle becomes the clipping window, and the old
             ' one is hidden only after the switch.
             m_vidWin2.Show()
             SN_UpdateClippingWindow(m_vidWin2.Handle, m_iBoard)
             m_vidWin.Hide()
-            sdiNum = 1
+            winNum = 1
         Else
             m_vidWin.Show()
             SN_UpdateClippingWindow(m_vidWin.Handle, m_iBoard)
             m_vidWin2.Hide()
-            sdiNum = 0
+            winNum = 0
         End If
     End Sub
     Private Sub AspectRatioBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AspectRatioBtn.Click
@@ -849,7 +849,7 @@ Partial Public Class Demo
 
         SN_SetNotifyDuringFilePlay(Me.Handle, WM_PLAYEVENT, m_iBoard)
         SN_PlaybackVideoW(m_sFilenameVid, m_iBoard)
-        SN_PlaybackSetRate(m_iPlaybackRate, m_iBoard)
+        SN_PlaybackSetRate(m_dPlaybackRate, m_iBoard)
         PlayFileSliderUpdateTimer.Interval = 250    ' We want to check it every 250 mS
         PlayFileSliderUpdateTimer.Start()
     End Sub
@@ -858,9 +858,9 @@ Partial Public Class Demo
         SN_StopPlayback(m_iBoard)
         PlayFileSliderUpdateTimer.Stop()
         m_vidWin.Hide()
-        m_iPlaybackRate = 1.0
-        SN_PlaybackSetRate(m_iPlaybackRate, m_iBoard)
-        PlaySpeedLbl.Text = m_iPlaybackRate.ToString("x0.0")
+        m_dPlaybackRate = 1.0
+        SN_PlaybackSetRate(m_dPlaybackRate, m_iBoard)
+        PlaySpeedLbl.Text = m_dPlaybackRate.ToString("x0.0")
     End Sub
 
     Private Sub PausePlayVidBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PausePlayVidBtn.Click
@@ -885,16 +885,16 @@ Partial Public Class Demo
     End Sub
 
     Private Sub SlowPlayVidBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SlowPlayVidBtn.Click
-        m_iPlaybackRate = 0.5 * m_iPlaybackRate
-        SN_PlaybackSetRate(m_iPlaybackRate, m_iBoard)
-        Dim s As String = String.Format("x{0:0.0}", m_iPlaybackRate)
+        m_dPlaybackRate = 0.5 * m_dPlaybackRate
+        SN_PlaybackSetRate(m_dPlaybackRate, m_iBoard)
+        Dim s As String = String.Format("x{0:0.0}", m_dPlaybackRate)
         PlaySpeedLbl.Text = s
     End Sub
 
     Private Sub FfwdPlayVidBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FfwdPlayVidBtn.Click
-        m_iPlaybackRate = 2.0 * m_iPlaybackRate
-        SN_PlaybackSetRate(m_iPlaybackRate, m_iBoard)
-        Dim s As String = String.Format("x{0:0.0}", m_iPlaybackRate)
+        m_dPlaybackRate = 2.0 * m_dPlaybackRate
+        SN_PlaybackSetRate(m_dPlaybackRate, m_iBoard)
+        Dim s As String = String.Format("x{0:0.0}", m_dPlaybackRate)
         PlaySpeedLbl.Text = s
     End Sub
 

@@ -191,7 +191,7 @@ Partial Public Class Demo
   ''' <summary>
   ''' The value is a Double because SN_PlaybackSetRate takes dRate As Double.
   ''' </summary>
-  Private m_iPlaybackRate As Double
+  Private m_dPlaybackRate As Double
   ''' <summary>
   ''' Flags that are passed to the native calls are kept as Integer rather than Boolean, matching
   ''' the Integer parameters such as bPause, bDisplayVideo and bMute.
