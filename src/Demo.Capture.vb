@@ -57,11 +57,10 @@ Partial Public Class Demo
     ''' </summary>
     Public Function OnRecordDone(ByRef m As Message) As Int32
 
-        Dim filename_bytes As Byte()
         Dim rc As Int32
         Dim termreason As String
-        Dim filename_str As New String(" "c, 256)
-        Dim unicode_str As String = New String(" "c, 256)
+        Dim filename_str As String
+        Dim unicode_str As String
         Dim ByteArray As Byte()
         Dim UnicodeBytes As Byte()
         Dim i As Integer
@@ -158,11 +157,9 @@ Partial Public Class Demo
         Dim rc, numboards As Int32
         Dim i As Int32
         Dim boardname As String
-        Dim dvi_idx As Object
+        Dim dvi_idx As Int32
         Dim dvi_test As Int32
         Dim speed_str As String
-        Dim rect As Rectangle
-        Dim sz As Size
 
         CenterToScreen()
 
@@ -204,9 +201,6 @@ Partial Public Class Demo
             ' The index passed to SN_SetMergeMethod is the combo position, so MID2246_FIELDALG_MERGE
             ' here matches the "Merge" entry selected above.
             SN_SetMergeMethod(MID2246_FIELDALG_MERGE, New MergeCallBack(AddressOf CMerge.CustMergeCallBack), m_iBoard)
-
-            sz = Size
-            rect = Rectangle.FromLTRB(STARTL_POSITION, STARTT_POSITION, 590, STARTB_POSITION)
 
             SN_GetMute(m_bMute, m_iBoard)
             If (m_bMute <> 0) Then
@@ -296,13 +290,13 @@ Partial Public Class Demo
             ' not the text.
             dvi_idx = MID2246_DVIRES_W1920H1080
             SelDVIOut.SelectedIndex = dvi_idx
-            SelDVIOut.Text = CStr(m_cmbDVIOut(CInt(dvi_idx)))
+            SelDVIOut.Text = CStr(m_cmbDVIOut(dvi_idx))
             dvi_test = 0
             m_DviClipL = 0
             m_DviClipT = 0
             m_DviClipR = 0
             m_DviClipB = 0
-            SN_SetDvi(CInt(dvi_idx), dvi_test, m_DviClipL, m_DviClipT, m_DviClipR, m_DviClipB, m_iBoard)
+            SN_SetDvi(dvi_idx, dvi_test, m_DviClipL, m_DviClipT, m_DviClipR, m_DviClipB, m_iBoard)
 
         End If
     End Sub
@@ -406,11 +400,9 @@ Partial Public Class Demo
     ''' earlier are not re-sent to the new board.
     ''' </summary>
     Private Sub BoardList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BoardList.SelectedIndexChanged
-        Dim rc As Int32
         'no need to call init for all boards 
-        rc = BoardList.SelectedIndex
         'Pick another board to control the demo
-        m_iBoard = rc
+        m_iBoard = BoardList.SelectedIndex
     End Sub
 
     ''' <summary>
@@ -512,7 +504,6 @@ Partial Public Class Demo
         Dim rc As Int32
 
         'Some messagebox data types
-        Dim result As DialogResult
         Dim oBtn As MessageBoxButtons = MessageBoxButtons.OK
         Dim oIcon As MessageBoxIcon = MessageBoxIcon.Error
 
@@ -566,10 +557,6 @@ Partial Public Class Demo
     ''' </summary>
     Private Sub StopStreamBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopStreamBtn.Click
 
-        Dim errorstring As String
-
-        Dim oBtn As MessageBoxButtons = MessageBoxButtons.OK
-        Dim oIcon As MessageBoxIcon = MessageBoxIcon.Error
         Dim rc As Int32
 
         'Stop Stream

@@ -9,7 +9,6 @@ Partial Public Class Demo
     Private Sub OvlImageBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OvlImageBtn.Click
         Dim i As Integer
         Dim tblen As Integer
-        Dim dummy As Integer
         Dim fileopen As OpenFileDialog
         Dim tbname As String
         Dim tbUtf8() As Byte
@@ -36,7 +35,7 @@ Partial Public Class Demo
             ' holds the zero terminator. A path of 8 ASCII characters such as "C:\a.bmp" gives 8
             ' encoded bytes and a 9-byte array with index 8 set to 0.
             ReDim tbUtf8(tblen)
-            dummy = utf8.GetBytes(tbname, 0, tbname.Length, tbUtf8, 0)
+            utf8.GetBytes(tbname, 0, tbname.Length, tbUtf8, 0)
             tbUtf8(tblen) = 0
             i = SN_OverlayImage(m_OvlX, m_OvlY, tbUtf8(0), regnflag, m_iBoard)
             i = i Or SN_UpdateOverlay(m_iBoard)
@@ -168,7 +167,6 @@ Partial Public Class Demo
 
     Private Function Unicode_to_UTF8(ByVal sIn As String) As Byte()
         Dim tblen As Integer
-        Dim dummy As Integer
         Dim utf8 As System.Text.UTF8Encoding = New System.Text.UTF8Encoding()
         Dim tbUtf8() As Byte
 
@@ -176,7 +174,7 @@ Partial Public Class Demo
         ' Same sizing as the image button: upper bound tblen leaves one spare byte for the zero
         ' terminator, so "logo.bmp" becomes 8 bytes plus a trailing 0.
         ReDim tbUtf8(tblen)
-        dummy = utf8.GetBytes(sIn, 0, sIn.Length, tbUtf8, 0)
+        utf8.GetBytes(sIn, 0, sIn.Length, tbUtf8, 0)
         tbUtf8(tblen) = 0
         Return tbUtf8
     End Function
@@ -635,9 +633,6 @@ Partial Public Class Demo
     Private Sub SwapWindBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SwapWindBtn.Click
         ' Static keeps the value between clicks, so each click alternates between the two windows.
         Static winNum As Integer = 0
-        Dim rect As Rectangle
-        Dim rect2 As Rectangle
-        rect = Me.DesktopBounds
 
         If winNum = 0 Then
 
