@@ -243,13 +243,13 @@ Partial Public Class Demo
         delta1 = 1
         delta2 = 2
 
-        pos3x = STARTB_POSITION
+        pos3x = 400
         pos3y = 100
         deltax3 = 3
         deltay3 = -5
 
         pos4x = 600
-        pos4y = STARTB_POSITION
+        pos4y = 400
         deltax4 = -1
         deltay4 = 2
 
@@ -304,7 +304,7 @@ Partial Public Class Demo
             SN_OverlayImageIdx(5, pos4x, pos4y, so(0), regionsnap, m_iBoard)       '"O.bmp"
 
             ovlText.SetText(pos4x.ToString & ", " & pos4y.ToString)
-            SN_OverlayTextIdx(6, pos4x, pos4y + MID2246_SOURCE_NUM, ovlText.GetOvlBytes()(0), regionsnap, m_iBoard)
+            SN_OverlayTextIdx(6, pos4x, pos4y + 10, ovlText.GetOvlBytes()(0), regionsnap, m_iBoard)
 
             i = SN_UpdateOverlay(m_iBoard)
 
@@ -411,10 +411,9 @@ Partial Public Class Demo
                     SN_MoveOverlay(5, pos4x, pos4y, m_iBoard)
 
                     ' The label text changes with the position, so it is rebuilt and resent every
-                    ' frame rather than moved. It is offset downward from the O image by
-                    ' MID2246_SOURCE_NUM.
+                    ' frame rather than moved. It is offset 10 pixels downward from the O image.
                     ovlText.SetText(pos4x.ToString & ", " & pos4y.ToString)
-                    SN_OverlayTextIdx(6, pos4x, pos4y + MID2246_SOURCE_NUM, ovlText.GetOvlBytes()(0), regionsnap, m_iBoard)
+                    SN_OverlayTextIdx(6, pos4x, pos4y + 10, ovlText.GetOvlBytes()(0), regionsnap, m_iBoard)
 
                     SN_MoveOverlay(7, pos5x, pos5y, m_iBoard)
 
