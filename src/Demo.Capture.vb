@@ -196,8 +196,8 @@ Partial Public Class Demo
             m_cmbMergeFields.Add("Interpolate")
             m_cmbMergeFields.Add("Custom")
             MergeFields.Items.AddRange(m_cmbMergeFields.ToArray())
-            MergeFields.Text = CStr(m_cmbMergeFields(2))
-            MergeFields.SelectedIndex = 2
+            MergeFields.Text = CStr(m_cmbMergeFields(MID2246_FIELDALG_MERGE))
+            MergeFields.SelectedIndex = MID2246_FIELDALG_MERGE
             ' The index passed to SN_SetMergeMethod is the combo position, so MID2246_FIELDALG_MERGE
             ' here matches the "Merge" entry selected above.
             SN_SetMergeMethod(MID2246_FIELDALG_MERGE, New MergeCallBack(AddressOf CMerge.CustMergeCallBack), m_iBoard)
